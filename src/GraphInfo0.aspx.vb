@@ -1,0 +1,9 @@
+Partial Public Class GraphInfo0
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Reached by Server.Transfer, which is no postback here: "Y" makes the master reselect the chosen province.
+        Application("CheckStart") = "Y"
+    End Sub
+
+End Class

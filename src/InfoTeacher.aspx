@@ -1,0 +1,4 @@
+<%@ Page Language="VB" MasterPageFile="~/HeadMapMaster_vb.master" %>
+<asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
+    <h3>ข้อมูลครู</h3>
+</asp:Content>
