@@ -27,7 +27,7 @@ Public Class PortalTests
     End Sub
 
     <Fact>
-    Public Sub ProvinceFileIsNamedAndUnlockedByItsCode()
+    Public Sub ProvinceFilePasswordAndTwoDigitRules()
         Dim master As New MasterPage
         ' 203425671 in base 15 is 1 2 C D 4 4 1 6.
         Assert.Equal("Seco12CD4416.2553", master.GenAreaPassword("20" & "34" & "2567" & "1"))
