@@ -3,7 +3,7 @@ Partial Public Class _Default
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Runs before the master's Page_Load: each visit to the home page starts from the first province and is counted.
-        Application("CheckStart") = "N"
+        Session("CheckStart") = "N"
     End Sub
 
 End Class

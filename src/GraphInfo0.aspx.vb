@@ -3,7 +3,7 @@ Partial Public Class GraphInfo0
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Reached by Server.Transfer, which is no postback here: "Y" makes the master reselect the chosen province.
-        Application("CheckStart") = "Y"
+        Session("CheckStart") = "Y"
     End Sub
 
 End Class

@@ -5,7 +5,7 @@ Partial Public Class GraphInfo1
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Reached by Server.Transfer, which is no postback here: "Y" makes the master reselect the chosen province.
-        Application("CheckStart") = "Y"
+        Session("CheckStart") = "Y"
 
         lblBanner.Text = CStr(Session("ChartBanner"))
         GridView1.DataSource = ReadStatistic(CStr(Session("RDSQL1")))
@@ -15,7 +15,7 @@ Partial Public Class GraphInfo1
     End Sub
 
     Function ReadStatistic(ByVal _strSQL As String) As DataTable
-        Dim _RDConnect As OleDbConnection = New OleDbConnection(CStr(Application("RDProvider")))
+        Dim _RDConnect As OleDbConnection = New OleDbConnection(CStr(Session("RDProvider")))
         Dim _RDOLEDB As New OleDbDataAdapter(_strSQL, _RDConnect)
         Dim _RDDST As New DataSet
         _RDOLEDB.Fill(_RDDST, "Statistic")

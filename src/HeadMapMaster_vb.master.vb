@@ -20,7 +20,7 @@ Partial Public Class MasterPage1
         Dim PVCode As String
         ' A missing key gives Nothing, which the & joins below treat as empty, so the logo path
         ' becomes "Image/lg.jpg".
-        PVCode = Application.Item("PVCode4")
+        PVCode = Session.Item("PVCode4")
 
         lblProgram.Text = Application.Item("ProgramHeader") & " [ชุดสารสนเทศโรงเรียน]"
         lblOffice.Text = Application.Item("OfficeHeader") & " [" & PVCode & "]"

@@ -26,7 +26,7 @@ Partial Public Class MasterMap
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim PVCode As String
-        PVCode = Application.Item("PVCode4")
+        PVCode = Session.Item("PVCode4")
 
         lblProgram.Text = Application.Item("ProgramHeader") & " [ชุดแผนที่โรงเรียน]"
         lblOffice.Text = Application.Item("OfficeHeader") & " [" & PVCode & "]"
@@ -58,8 +58,7 @@ Partial Public Class MasterMap
             End If
         End If
 
-        ' Session values are Nothing when unset, and the ToString calls below then throw, so all
-        ' four keys must be set first.
+        ' Session values are Nothing when unset, which the & joins below take as empty.
         FromLatitude = Me.Session.Item("From_GPS_N")
         FromLongitude = Me.Session.Item("From_GPS_E")
         ToLatitude = Me.Session.Item("To_GPS_N")
@@ -67,7 +66,7 @@ Partial Public Class MasterMap
 
         RoadMap.Text = Me.Session.Item("MapHeader")
         ' With From 13.7, 100.5 and To 14.0, 100.6 this gives "N13.7 E100.5=>N14.0 E100.6".
-        SubMap.Text = "N" & FromLatitude.ToString & " E" & FromLongitude.ToString & "=>" & "N" & ToLatitude.ToString & " E" & ToLongitude.ToString
+        SubMap.Text = "N" & FromLatitude & " E" & FromLongitude & "=>" & "N" & ToLatitude & " E" & ToLongitude
 
     End Sub
 

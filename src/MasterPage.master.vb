@@ -33,8 +33,8 @@ Public Class MasterPage
     Protected WithEvents ErrorMessage As System.Web.UI.WebControls.Label
     Protected WithEvents form1 As System.Web.UI.HtmlControls.HtmlForm
 
-    Public PubUser As String = "Students'51"
-    Public PubPassword As String = "555"
+    Public PubUser As String = System.Web.Configuration.WebConfigurationManager.AppSettings("PubUser")
+    Public PubPassword As String = System.Web.Configuration.WebConfigurationManager.AppSettings("PubPassword")
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim _lcInfoProvider As String
         Dim _lcProvinceProvider As String
@@ -43,10 +43,8 @@ Public Class MasterPage
         If Not Page.IsPostBack Then
 
             fUser.Text = PubUser
-            fPassword.Text = PubPassword
-            fPassword.ToolTip = PubPassword
 
-            If CStr(Application("CheckStart")) = "N" Or CStr(Application("CheckStart")) = "" Then
+            If CStr(Session("CheckStart")) = "N" Or CStr(Session("CheckStart")) = "" Then
 
                 Dim _lcPassword As String = "information"
                 Dim _lcDB As String = Server.MapPath("~/databases/information.accdb")
@@ -117,21 +115,21 @@ Public Class MasterPage
                 Dim _SchoolDST As New DataSet
                 _OLEDADPProvinceProvider.Fill(_SchoolDST, "info1")
 
-                Application("PVCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-                Application("PVCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
+                Session("PVCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+                Session("PVCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
                 Session("PVName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
                 Session("PVDB") = _SchoolDST.Tables("info1").Rows(0).Item("databasename").ToString
                 Session("PVTerm") = _SchoolDST.Tables("info1").Rows(0).Item("dataterm").ToString
                 Session("PVYear") = _SchoolDST.Tables("info1").Rows(0).Item("datayear").ToString
                 Session("PVUserPW") = _SchoolDST.Tables("info1").Rows(0).Item("datapassword").ToString
 
-                Application("ProvinceCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-                Application("ProvinceName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
-                Application("ProvinceCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
+                Session("ProvinceCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+                Session("ProvinceName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
+                Session("ProvinceCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
 
                 lblProgram.Text = "โปรแกรมสารสนเทศโรงเรียนจังหวัด" & CStr(Session("PVName"))
-                VarProvince.Text = CStr(Application("PVCode"))
-                VarProvince4.Text = CStr(Application("PVCode4"))
+                VarProvince.Text = CStr(Session("PVCode"))
+                VarProvince4.Text = CStr(Session("PVCode4"))
                 VarSchool.Text = "0000000000"
                 _SchoolDST = Nothing
                 _InfoProvinceProvider.Close()
@@ -140,9 +138,9 @@ Public Class MasterPage
 
                 Dim _xvCode As String = "_"
                 Dim _xyLevel As String = "34"
-                Dim _xDBName As String = "SCDB_" & CStr(Application("PVCode")) & _xvCode & _xyLevel & _xvCode & CStr(Session("PVYear")) & _xvCode & CStr(Session("PVTerm")) & ".ACCDB"
+                Dim _xDBName As String = "SCDB_" & CStr(Session("PVCode")) & _xvCode & _xyLevel & _xvCode & CStr(Session("PVYear")) & _xvCode & CStr(Session("PVTerm")) & ".ACCDB"
                 Dim _DBPPFile As String = Server.MapPath("~/databases/" & _xDBName)
-                Dim _xPassword As String = GenAreaPassword(CStr(Application("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
+                Dim _xPassword As String = GenAreaPassword(CStr(Session("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
                 Dim _lc1Provider As String
                 _lc1Provider = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _DBPPFile & ";Jet OLEDB:Database Password=" & _xPassword & ";Persist Security Info=False"
 
@@ -157,7 +155,7 @@ Public Class MasterPage
 
                 Dim Rootnode As New TreeNode
                 Rootnode.Text = CStr(Session("PVName"))
-                Rootnode.Value = CStr(Application("PVCode4"))
+                Rootnode.Value = CStr(Session("PVCode4"))
                 TreeView1.Nodes.Add(Rootnode)
 
                 If _Info1ProvinceDST.Tables(0).Rows.Count > 0 Then
@@ -167,17 +165,17 @@ Public Class MasterPage
                         parentnode.Value = _info1ProvinceDR.Item("sch_id").ToString
                         Rootnode.ChildNodes.Add(parentnode)
                     Next
+
+                    _SchoolId = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_id").ToString
+
+                    _SchoolName = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_name").ToString
                 End If
-
-                _SchoolId = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_id").ToString
-
-                _SchoolName = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_name").ToString
 
                 _Info1ProvinceDST = Nothing
                 _InfoProvinceConnect.Close()
                 _InfoProvinceConnect = Nothing
 
-                Application("RDProvider") = GenProvinceProvider(CStr(Application("PVCode")), _xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
+                Session("RDProvider") = GenProvinceProvider(CStr(Session("PVCode")), _xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
 
             Else
                 lblDate.Text = digit2(Now.Day) & "/" & digit2(Now.Month) & "/" & digit2(Now.Year + 543)
@@ -215,9 +213,9 @@ Public Class MasterPage
                 _ListProvinceProvider = Nothing
 
                 fProvince.SelectedIndex = _
-                fProvince.Items.IndexOf(fProvince.Items.FindByValue(CStr(Application("PVCode4"))))
+                fProvince.Items.IndexOf(fProvince.Items.FindByValue(CStr(Session("PVCode4"))))
 
-                Dim _sProvinceProviderCode As String = CStr(Application("PVCode4"))
+                Dim _sProvinceProviderCode As String = CStr(Session("PVCode4"))
 
                 ' หน่วยงาน
                 _lcProvinceProvider = GenInfoProvider()
@@ -230,11 +228,11 @@ Public Class MasterPage
                 _OLEDADPProvinceProvider.Fill(_SchoolDST, "info1")
 
 
-                Application("PVCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-                Application("PVCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
-                Application("ProvinceCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-                Application("ProvinceName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
-                Application("ProvinceCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
+                Session("PVCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+                Session("PVCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
+                Session("ProvinceCode") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+                Session("ProvinceName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
+                Session("ProvinceCode4") = _SchoolDST.Tables("info1").Rows(0).Item("code").ToString
                 Session("PVName") = _SchoolDST.Tables("info1").Rows(0).Item("description").ToString
                 Session("PVDB") = _SchoolDST.Tables("info1").Rows(0).Item("databasename").ToString
                 Session("PVTerm") = _SchoolDST.Tables("info1").Rows(0).Item("dataterm").ToString
@@ -243,8 +241,8 @@ Public Class MasterPage
 
 
                 lblProgram.Text = "โปรแกรมสารสนเทศโรงเรียนจังหวัด" & CStr(Session("PVName"))
-                VarProvince.Text = CStr(Application("PVCode"))
-                VarProvince4.Text = CStr(Application("PVCode4"))
+                VarProvince.Text = CStr(Session("PVCode"))
+                VarProvince4.Text = CStr(Session("PVCode4"))
                 VarSchool.Text = "0000000000"
                 _SchoolDST = Nothing
                 _InfoProvinceProvider.Close()
@@ -253,9 +251,9 @@ Public Class MasterPage
 
                 Dim _xvCode As String = "_"
                 Dim _xyLevel As String = "34"
-                Dim _xDBName As String = "SCDB_" & CStr(Application("PVCode")) & _xvCode & _xyLevel & _xvCode & CStr(Session("PVYear")) & _xvCode & CStr(Session("PVTerm")) & ".ACCDB"
+                Dim _xDBName As String = "SCDB_" & CStr(Session("PVCode")) & _xvCode & _xyLevel & _xvCode & CStr(Session("PVYear")) & _xvCode & CStr(Session("PVTerm")) & ".ACCDB"
                 Dim _DBPPFile As String = Server.MapPath("~/databases/" & _xDBName)
-                Dim _xPassword As String = GenAreaPassword(CStr(Application("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
+                Dim _xPassword As String = GenAreaPassword(CStr(Session("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
                 Dim _lc1Provider As String
                 _lc1Provider = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _DBPPFile & ";Jet OLEDB:Database Password=" & _xPassword & ";Persist Security Info=False"
 
@@ -271,7 +269,7 @@ Public Class MasterPage
                 TreeView1.Nodes.Clear()
                 Dim Rootnode As New TreeNode
                 Rootnode.Text = CStr(Session("PVName"))
-                Rootnode.Value = CStr(Application("PVCode4"))
+                Rootnode.Value = CStr(Session("PVCode4"))
                 TreeView1.Nodes.Add(Rootnode)
 
 
@@ -282,22 +280,22 @@ Public Class MasterPage
                         parentnode.Value = _info1ProvinceDR.Item("sch_id").ToString
                         Rootnode.ChildNodes.Add(parentnode)
                     Next
+
+                    _SchoolId = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_id").ToString
+
+                    _SchoolName = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_name").ToString
                 End If
-
-                _SchoolId = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_id").ToString
-
-                _SchoolName = _Info1ProvinceDST.Tables("School").Rows(0).Item("sch_name").ToString
 
 
                 _Info1ProvinceDST = Nothing
                 _InfoProvinceConnect.Close()
                 _InfoProvinceConnect = Nothing
 
-                Application("RDProvider") = GenProvinceProvider(CStr(Application("PVCode")), _xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
+                Session("RDProvider") = GenProvinceProvider(CStr(Session("PVCode")), _xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
                 Dim LogoFileName As String
                 Dim LogoFilePath As String
                 Dim pathToSave As String
-                LogoFileName = "Image/lg" & CStr(Application("PVCode4")) & ".jpg"
+                LogoFileName = "Image/lg" & CStr(Session("PVCode4")) & ".jpg"
                 LogoFilePath = "~/" & LogoFileName
                 pathToSave = Server.MapPath(LogoFilePath)
                 If System.IO.File.Exists(pathToSave) Then
@@ -386,7 +384,7 @@ Public Class MasterPage
     Protected Sub TreeView1_SelectedNodeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.SelectedNodeChanged
         VarSelected.Text = TreeView1.SelectedNode.Value
 
-        Dim LogoFileName As String = "Image/lg" & CStr(Application("PVCode4")) & ".jpg"
+        Dim LogoFileName As String = "Image/lg" & CStr(Session("PVCode4")) & ".jpg"
         Dim LogoFilePath As String = "~/" & LogoFileName
         Dim pathToSave As String = Server.MapPath(LogoFilePath)
 
@@ -450,11 +448,11 @@ Public Class MasterPage
         Dim SchoolDS As New DataSet
         OLEDADPProvinceProvider.Fill(SchoolDS, "info1")
 
-        Application("PVCode") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-        Application("PVCode4") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString
-        Application("ProvinceCode") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
-        Application("ProvinceName") = SchoolDS.Tables("info1").Rows(0).Item("description").ToString
-        Application("ProvinceCode4") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString
+        Session("PVCode") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+        Session("PVCode4") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString
+        Session("ProvinceCode") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString.Substring(2, 2)
+        Session("ProvinceName") = SchoolDS.Tables("info1").Rows(0).Item("description").ToString
+        Session("ProvinceCode4") = SchoolDS.Tables("info1").Rows(0).Item("code").ToString
 
         Session("PVName") = SchoolDS.Tables("info1").Rows(0).Item("description").ToString
         Session("PVDB") = SchoolDS.Tables("info1").Rows(0).Item("databasename").ToString
@@ -463,8 +461,8 @@ Public Class MasterPage
         Session("PVUserPW") = SchoolDS.Tables("info1").Rows(0).Item("datapassword").ToString
 
         lblProgram.Text = "โปรแกรมสารสนเทศโรงเรียนจังหวัด" & CStr(Session("PVName"))
-        VarProvince.Text = CStr(Application("PVCode"))
-        VarProvince4.Text = CStr(Application("PVCode4"))
+        VarProvince.Text = CStr(Session("PVCode"))
+        VarProvince4.Text = CStr(Session("PVCode4"))
         VarSchool.Text = "0000000000"
 
 
@@ -474,9 +472,9 @@ Public Class MasterPage
 
         Dim xvCode As String = "_"
         Dim xyLevel As String = "34"
-        Dim xDBName As String = "SCDB_" & CStr(Application("PVCode")) & xvCode & xyLevel & xvCode & CStr(Session("PVYear")) & xvCode & CStr(Session("PVTerm")) & ".ACCDB"
+        Dim xDBName As String = "SCDB_" & CStr(Session("PVCode")) & xvCode & xyLevel & xvCode & CStr(Session("PVYear")) & xvCode & CStr(Session("PVTerm")) & ".ACCDB"
         Dim DBPPFile As String = Server.MapPath("~/databases/" & xDBName)
-        Dim xPassword As String = GenAreaPassword(CStr(Application("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
+        Dim xPassword As String = GenAreaPassword(CStr(Session("PVCode")) & "34" & CStr(Session("PVYear")) & CStr(Session("PVTerm")))
         Dim _lc1Provider As String
         _lc1Provider = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & DBPPFile & ";Jet OLEDB:Database Password=" & xPassword & ";Persist Security Info=False"
 
@@ -493,7 +491,7 @@ Public Class MasterPage
         TreeView1.Nodes.Clear()
         Dim Rootnode As New TreeNode
         Rootnode.Text = CStr(Session("PVName"))
-        Rootnode.Value = CStr(Application("PVCode4"))
+        Rootnode.Value = CStr(Session("PVCode4"))
         TreeView1.Nodes.Add(Rootnode)
 
 
@@ -504,23 +502,23 @@ Public Class MasterPage
                 parentnode.Value = info1SchoolDR.Item("sch_id").ToString
                 Rootnode.ChildNodes.Add(parentnode)
             Next
+
+            SchoolId = Info1SchoolDST.Tables("School").Rows(0).Item("sch_id").ToString
+
+            SchoolName = Info1SchoolDST.Tables("School").Rows(0).Item("sch_name").ToString
         End If
-
-        SchoolId = Info1SchoolDST.Tables("School").Rows(0).Item("sch_id").ToString
-
-        SchoolName = Info1SchoolDST.Tables("School").Rows(0).Item("sch_name").ToString
 
         Info1SchoolDST = Nothing
         InfoSchool1.Close()
         InfoSchool1 = Nothing
 
 
-        Application("RDProvider") = GenProvinceProvider(CStr(Application("PVCode")), xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
+        Session("RDProvider") = GenProvinceProvider(CStr(Session("PVCode")), xyLevel, CStr(Session("PVYear")), CStr(Session("PVTerm")))
         Dim LogoFileName As String
         Dim LogoFilePath As String
         Dim pathToSave As String
 
-        LogoFileName = "Image/lg" & CStr(Application("PVCode4")) & ".jpg"
+        LogoFileName = "Image/lg" & CStr(Session("PVCode4")) & ".jpg"
         LogoFilePath = "~/" & LogoFileName
         pathToSave = Server.MapPath(LogoFilePath)
 
@@ -603,45 +601,45 @@ Public Class MasterPage
     Protected Sub BtnInfoSchool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnInfoSchool.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         Server.Transfer("InfoSchool.aspx")
     End Sub
 
     Protected Sub BtnInfoTeacher_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnInfoTeacher.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         Server.Transfer("InfoTeacher.aspx")
     End Sub
 
     Protected Sub BtnInfoStudent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnInfoStudent.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         Server.Transfer("InfoStudent.aspx")
     End Sub
 
     Protected Sub BtnInfoStategy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnInfoStategy.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
 
         If fUser.Text.ToString = PubUser And fPassword.Text.ToUpper = PubPassword Then
-            Application("UserStatus") = "Y"
+            Session("UserStatus") = "Y"
         Else
-            Application("UserStatus") = "N"
+            Session("UserStatus") = "N"
         End If
 
         Server.Transfer("InfoGPA.aspx")
@@ -650,14 +648,14 @@ Public Class MasterPage
     Protected Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         If fUser.Text.ToString = PubUser And fPassword.Text.ToUpper = PubPassword Then
-            Application("UserStatus") = "Y"
+            Session("UserStatus") = "Y"
         Else
-            Application("UserStatus") = "N"
+            Session("UserStatus") = "N"
         End If
         Server.Transfer("InfoContent.aspx")
     End Sub
@@ -665,14 +663,14 @@ Public Class MasterPage
     Protected Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         If fUser.Text.ToString = PubUser And fPassword.Text.ToUpper = PubPassword Then
-            Application("UserStatus") = "Y"
+            Session("UserStatus") = "Y"
         Else
-            Application("UserStatus") = "N"
+            Session("UserStatus") = "N"
         End If
 
         Server.Transfer("ListSubject.aspx")
@@ -682,10 +680,10 @@ Public Class MasterPage
     Protected Sub BtnInfoGeneral_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnInfoGeneral.Click
         Application("ProgramHeader") = lblProgram.Text
         Application("OfficeHeader") = lblOffice.Text
-        Application("PVCode") = CStr(Application("ProvinceCode"))
-        Application("PVCode4") = CStr(Application("ProvinceCode4"))
-        Session("PVName") = CStr(Application("ProvinceName"))
-        Session("PVProvider") = CStr(Application("RDProvider"))
+        Session("PVCode") = CStr(Session("ProvinceCode"))
+        Session("PVCode4") = CStr(Session("ProvinceCode4"))
+        Session("PVName") = CStr(Session("ProvinceName"))
+        Session("PVProvider") = CStr(Session("RDProvider"))
         Server.Transfer("Strategy1.aspx")
     End Sub
 End Class

@@ -45,6 +45,9 @@ Public Class PortalTests
         Assert.Contains("<option selected=""selected"" value=""1021"">", Web.Page)
         Assert.Contains("[1021010001] อนุบาลระยอง", Web.Page)
         Assert.DoesNotContain("1020010001", Web.Page)
+
+        Web.Submit("__EVENTTARGET", "ctl00$fProvince", "ctl00$fProvince", "1022")
+        Assert.Equal("โปรแกรมสารสนเทศโรงเรียนจังหวัดตราด", Web.Text("lblProgram"))
     End Sub
 
     <Fact>
@@ -67,6 +70,8 @@ Public Class PortalTests
             Dim button = section.Split(":"c)
             Web.Open("Default.aspx")
             Web.Submit("__EVENTTARGET", "ctl00$fProvince", "ctl00$fProvince", "1021")
+            ' Meanwhile another visitor opens the home page, on the first province.
+            Call New Browser().Open("Default.aspx")
             Web.Submit("ctl00$" & button(0), "x")
             Assert.Contains("<h3>" & button(1) & "</h3>", Web.Page)
             Assert.Equal("โปรแกรมสารสนเทศโรงเรียนจังหวัดระยอง [ชุดสารสนเทศโรงเรียน]", Web.Text("lblProgram"))
@@ -78,9 +83,12 @@ Public Class PortalTests
     Public Sub UserPagesNeedTheUserAndPassword()
         For Each button In {"BtnInfoStategy", "Button2", "Button3"}
             Web.Open("Default.aspx")
-            Web.Submit("ctl00$" & button, "x")
+            Assert.DoesNotMatch("<input [^>]*fPassword[^>]*555", Web.Page)
+            Web.Submit("ctl00$" & button, "x", "ctl00$fPassword", "555")
             Assert.Contains("[ชุดสารสนเทศโรงเรียน]", Web.Text("lblProgram"))
             Assert.DoesNotContain("lblNotice", Web.Page)
+            ' That lets in this visitor alone.
+            Assert.Contains("กรุณาใส่ชื่อผู้ใช้และรหัสผ่าน", New Browser().Open("InfoGPA.aspx"))
             Web.Open("Default.aspx")
             Web.Submit("ctl00$" & button, "x", "ctl00$fPassword", "55")
             Assert.Contains("กรุณาใส่ชื่อผู้ใช้และรหัสผ่าน", Web.Page)
@@ -104,6 +112,8 @@ Public Class PortalTests
         Web.Open("SchoolMap.aspx?MapHeader=" & Uri.EscapeDataString("เส้นทางไปโรงเรียนอนุบาลชลบุรี") & "&From_GPS_N=13.7&From_GPS_E=100.5&To_GPS_N=14.0&To_GPS_E=100.6")
         Assert.Equal("เส้นทางไปโรงเรียนอนุบาลชลบุรี", Web.Text("RoadMap"))
         Assert.Equal("N13.7 E100.5=>N14.0 E100.6", Web.Text("SubMap"))
+        Web.Open("SchoolMap.aspx")
+        Assert.Equal("N E=>N E", Web.Text("SubMap"))
     End Sub
 
     <Fact>

@@ -3,3 +3,4 @@ CREATE TABLE [information] ([code] TEXT, [description] TEXT, [databasename] TEXT
 INSERT INTO [information] VALUES ('0000', 'สำนักงานศึกษาธิการภาค 6', 'ฐานข้อมูลสารสนเทศโรงเรียน', 0, '', '', '', '0');
 INSERT INTO [information] VALUES ('1020', 'ชลบุรี', 'SCDB_20', 0, '1', '2567', '2020', '1');
 INSERT INTO [information] VALUES ('1021', 'ระยอง', 'SCDB_21', 0, '1', '2567', '2121', '1');
+INSERT INTO [information] VALUES ('1022', 'ตราด', 'SCDB_22', 0, '1', '2567', '2222', '1');
