@@ -3,11 +3,11 @@ Imports System.IO
 Partial Public Class MasterMap
     Inherits System.Web.UI.MasterPage
     'Declare global variables for your master page here
-    Public FromLatitude As String = ""
     ''' <summary>
     ''' These are set only in Page_Load, which runs after the content page's own Load, so they are
     ''' still empty there.
     ''' </summary>
+    Public FromLatitude As String = ""
     Public FromLongitude As String = ""
     Public ToLatitude As String = ""
     Public ToLongitude As String = ""
